@@ -17,6 +17,11 @@ Public Interface IIntegratorService
     Function AddStore(ByVal oStore As clsStore) As clsReturnValue
     Function RemoveStore(ByVal oStore As clsStore) As clsReturnValue
     Function GetPunchoutUrl() As String
+    Property Country() As String
+    Property ProLinkId() As String
+    Property StoresList() As StoreList
+    Property TestMode() As Boolean
+    Property User() As clsUser
 
     'Test methods
     Function GetDemoStore() As clsStore

@@ -3,7 +3,6 @@
 ''' constants below.
 ''' </summary>
 <Microsoft.VisualBasic.ComClass("2936e840-c6a3-4d86-ad67-6758199cfa05", "17462deb-a44a-411d-84bb-5f6839e1fe07", "fa2a621e-1771-47cf-9074-5693062e9345")> _
-<Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 Public Class IntegratorServiceCAN
     Implements IIntegratorService
 

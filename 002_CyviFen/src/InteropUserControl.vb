@@ -2,8 +2,7 @@ Imports CyviFen.IntegratorService
 Imports System.ComponentModel
 Imports System.Web.Services.Protocols
 
-<System.Runtime.InteropServices.Guid("70988faf-0ac9-4bd3-9945-aede3e003d73"), _
-ComClass("70988faf-0ac9-4bd3-9945-aede3e003d73", "1a064150-b6b3-447c-8e37-e450ac47ad54", "943f4b5b-8866-4429-9243-a4d89141e0d4")> _
+<ComClass("70988faf-0ac9-4bd3-9945-aede3e003d73", "1a064150-b6b3-447c-8e37-e450ac47ad54", "943f4b5b-8866-4429-9243-a4d89141e0d4")> _
 Partial Public Class InteropUserControl
 
 #Region "COM Registration"

@@ -7,7 +7,6 @@ Imports System.ServiceModel
 ''' old values.
 ''' </summary>
 <Microsoft.VisualBasic.ComClass("6f7e551f-d568-4f8b-a5be-36bffad2a45c", "d6aa5c55-5a39-4ce1-8dc5-c47bba1bd84d", "7171cdcd-2791-4cbd-8618-2f6f2de1ee82")> _
-<Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)> _
 Public Class IntegratorServiceUSA
     Implements IIntegratorService
 

@@ -2,8 +2,7 @@ Option Explicit
 
 Imports System.Runtime.InteropServices
 
-<ComClass(StoreList.ClassId, StoreList.InterfaceId, StoreList.EventsId), _
- GuidAttribute("3d1c4f46-489e-4703-9df2-7ae9c1769a6e")> _
+<ComClass(StoreList.ClassId, StoreList.InterfaceId, StoreList.EventsId)> _
 Public Class StoreList
 
 #Region "COM GUIDs"
