@@ -56,7 +56,6 @@ namespace ProDemand
 
             // M1 Data Transfer.
             oDataTransfer = new M1DataTransfer();
-            oDataTransfer.OnDataTransfer += new DataTransfer(oDataTransfer_OnDataTransfer);
         }
 
         public void oDataTransfer_OnDataTransfer(object sender, DataTransferEventArgs e)
@@ -88,6 +87,8 @@ namespace ProDemand
                 // HttpResponseException is turned into a dialog; anything else reaches the caller.
                 IntentDiscovery();
                 AuthDiscovery();
+                Properties.Settings.Default.DiscoveryDate = DateTime.Today;
+                Properties.Settings.Default.Save();
                 return true;
             }
             catch (HttpResponseException ex)
