@@ -7,15 +7,16 @@ here=$(cd "$(dirname "$0")" && pwd)
 case "${1:-}" in
   start)
     port=${2:-5443}
+    bash "$0" stop
     dotnet build "$here/StandIn.csproj" -nologo -v q -clp:ErrorsOnly >/dev/null || exit 1
     rm -f "$here/cert.pem"
     nohup dotnet "$here/bin/Debug/net10.0/StandIn.dll" --port "$port" --cert "$here/cert.pem" > "$here/standin.log" 2>&1 &
     echo $! > "$here/standin.pid"
     for _ in $(seq 50); do
-      curl -ks -o /dev/null "https://localhost:$port/" && break
+      [ -s "$here/cert.pem" ] && curl -ks -o /dev/null "https://localhost:$port/" && break
       sleep 0.2
     done
-    [ -s "$here/cert.pem" ] || { cat "$here/standin.log"; exit 1; }
+    kill -0 "$(cat "$here/standin.pid")" 2>/dev/null && [ -s "$here/cert.pem" ] || { cat "$here/standin.log"; exit 1; }
     cert-sync --quiet --user "$here/cert.pem" >/dev/null
     echo "stand-in running on https://localhost:$port (pid $(cat "$here/standin.pid"))"
     ;;

@@ -45,7 +45,7 @@ Namespace SOLDEMEXPunchout
             MyBase.New
             ' This goes through the shadowing Url setter. The base Url is still empty at this
             ' point, so the setter does not touch credentials here.
-            Me.Url = "https://www.partsportal.example/UAPServiceLayer/Services/Integrator.svc/basic"
+            Me.Url = Global.CyviFen.My.MySettings.Default.CyviFen_SOLDEMEXPunchout_Integrator
             ' Default credentials are turned on automatically only for a localhost endpoint on
             ' port 1024 or above. The flag stays False so that a later move to a real endpoint
             ' undoes it.

@@ -49,7 +49,7 @@ Namespace SOLDEMEXPunchout_Test
         ''' </summary>
         Public Sub New()
             MyBase.New
-            Me.Url = "https://test.ordering.example/UAPServiceLayer/Services/Integrator.svc/basic"
+            Me.Url = Global.CyviFen.My.MySettings.Default.CyviFen_SOLDEMEXPunchout_Test_Integrator
             ' A local endpoint gets the Windows default credentials but is marked as not explicit,
             ' so a later move to a remote Url drops them again. Any other endpoint is marked
             ' explicit, which stops the Url setter from ever changing credentials on its own.
