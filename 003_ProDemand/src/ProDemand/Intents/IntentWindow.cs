@@ -29,7 +29,7 @@ namespace ProDemand.Intents
             intent_type = intentType;
             info = integrationInfo;
 
-            ClientSize = new Size(intent_type.windowWidth, intent_type.windowHeight);
+            Size = new Size(intent_type.windowWidth, intent_type.windowHeight);
             if (intent_type.windowMaxSizeWidth != 0 && intent_type.windowMaxSizeHeight != 0)
                 MaximumSize = new Size(intent_type.windowMaxSizeWidth, intent_type.windowMaxSizeHeight);
 
