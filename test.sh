@@ -21,7 +21,7 @@ for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
   # tests, in-process, with the test assembly's config as its own.
   bin=$(dirname "$dll")
   cp "$runner"/xunit.console.exe "$runner"/xunit.runner.*.dll "$bin"/
-  cp "$dll.config" "$bin/xunit.console.exe.config" 2>/dev/null || cp "$runner/xunit.console.exe.config" "$bin"/
+  cp "$dll.config" "$bin/xunit.console.exe.config"
   out=$(cd "$bin" && mono xunit.console.exe "$(basename "$dll")" -appdomains denied 2>&1)
   echo "$out"
   line=$(echo "$out" | grep -E 'Total: [0-9]+' | tail -1)
