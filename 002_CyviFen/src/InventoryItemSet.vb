@@ -114,7 +114,7 @@ Public Class InventoryItemSet
             If nIndex >= 0 Then
                 colPartsItems.Remove(nIndex)
             Else
-                For i = 1 To colPartsItems.Count
+                For i = colPartsItems.Count To 1 Step -1
                     If colPartsItems(i).Partnumber = oPartItem.Partnumber And colPartsItems(i).Linecode = oPartItem.Linecode Then
                         colPartsItems.Remove(i)
                     End If

@@ -55,6 +55,14 @@ Public Class SetsTests
 
         oSet.RemoveItemBy(NewPart("BRK", "P2", Nothing))
         Assert.Equal(-1, oSet.FindPartItemByPartNumAndLineCode("BRK", "P2"))
+
+        Dim oAdjacent As New InventoryItemSet
+        oAdjacent.AddToSet(NewPart("BRK", "F1", "Acme"))
+        oAdjacent.AddToSet(NewPart("BRK", "F1", "Acme"))
+        oAdjacent.AddToSet(NewPart("BRK", "F2", "Acme"))
+        oAdjacent.RemoveItemBy(NewPart("BRK", "F1", Nothing))
+        Assert.Equal(-1, oAdjacent.FindPartItemByPartNumAndLineCode("BRK", "F1"))
+        Assert.Equal(1, oAdjacent.FindPartItemByPartNumAndLineCode("BRK", "F2"))
     End Sub
 
 End Class
