@@ -30,6 +30,9 @@ Module Host
             oExisting.TAMSAccountId = Arg(args, 4)
         End If
 
+        ' Every service call is synchronous; Mono's WCF client may post its reply to the UI thread's
+        ' context, which that same call is blocking, so leave no Windows Forms context installed.
+        WindowsFormsSynchronizationContext.AutoInstall = False
         Dim oControl As New InteropUserControl
         oProlinkIds(oControl.GetTestMode()) = Arg(args, 1)
         AddHandler oControl.GetParams, AddressOf OnGetParams
