@@ -112,7 +112,8 @@ Partial Public Class InteropUserControl
     End Function
 
     Public Function GetItegratorId() As String
-        ' The configured id is trimmed here, but the Add User handler sends it untrimmed.
+        ' The configured id is trimmed here; the Add User handler sends it untrimmed when the host
+        ' gave no id.
         Return Trim(My.Settings.IntegratorId)
     End Function
     Public Function GetTestMode() As Boolean
@@ -299,6 +300,9 @@ Partial Public Class InteropUserControl
     Dim oResp As Object
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddUser.Click
+        ' The integrator id SetProlinkParams took from the host, or the configured one before it.
+        Dim sIntegratorId As String = My.Settings.IntegratorId
+        If oSOLDEMEXMain.User IsNot Nothing Then sIntegratorId = oSOLDEMEXMain.User.IntegratorId
         oSOLDEMEXMain.User = New clsUser
 
         ' An e-mail address is required only when Country is "CAN"; other shops may leave it
@@ -309,7 +313,7 @@ Partial Public Class InteropUserControl
         End If
 
         With oSOLDEMEXMain.User
-            .IntegratorId = My.Settings.IntegratorId
+            .IntegratorId = sIntegratorId
             .ShopName = Trim(txtshopname.Text)
             .ContactPerson = Trim(txtcontact.Text)
             .AddressLine1 = Trim(txtaddr1.Text)

@@ -232,10 +232,11 @@ Public Class IntegratorServiceFactory
         Try
             oRet = _Integrator.AddUser
         Catch ex As Exception
-            ' After an earlier call, oRet still holds that result. It is reused with only
-            ' ProlinkId cleared, so its other fields keep their earlier values.
-            If oRet Is Nothing Then oRet = New clsReturnValue
+            ' A fresh result, so nothing of an earlier call's result is kept; the exception text
+            ' becomes the message.
+            oRet = New clsReturnValue
             oRet.ProlinkId = ""
+            oRet.Message = ex.Message
         End Try
         Return oRet
     End Function

@@ -12,6 +12,24 @@ Public Class ControlTests
         GetType(InteropUserControl).GetMethod(sHandler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oControl, New Object() {Nothing, EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' Presses the button and closes each message box it shows.
+    ''' </summary>
+    Private Shared Sub PressClosingDialogs(ByVal oControl As InteropUserControl, ByVal sHandler As String)
+        Dim oTimer As New Timer With {.Interval = 100}
+        AddHandler oTimer.Tick, Sub()
+                                    For Each oForm As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+                                        oForm.Close()
+                                    Next
+                                End Sub
+        oTimer.Start()
+        Try
+            Press(oControl, sHandler)
+        Finally
+            oTimer.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub RegisteredShopGetsItsStoresFromTheHost()
         Dim oControl As New InteropUserControl
@@ -33,6 +51,23 @@ Public Class ControlTests
         Dim oTabs As TabControl = Find(Of TabControl)(oControl, "tabCtrl")
         Assert.Equal(New String() {"TabAddStore", "TabRemoveStore"}, oTabs.TabPages.Cast(Of TabPage)().Select(Function(p) p.Name).ToArray())
         Assert.Equal(New Object() {"31"}, Find(Of ComboBox)(oControl, "cmbTamsStoreId").Items.Cast(Of Object)().ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub AddUserRegistersTheShopUnderTheHostsIntegratorId()
+        Dim oControl As New InteropUserControl
+        Dim oAdded As clsUser = Nothing
+        AddHandler oControl.AfterUserAdd, Sub(ByVal oUser As clsUser, ByVal bTestMode As Boolean) oAdded = oUser
+        Dim oShop As New clsUser
+        oShop.Country = "CAN"
+        oShop.ShopName = "Main Street Garage"
+        oShop.email = "shop@example.com"
+        oControl.SetProlinkParams("HOST_ID", "", oShop)
+
+        PressClosingDialogs(oControl, "Button1_Click")
+
+        Assert.Equal("HOST_ID", oAdded.IntegratorId)
+        Assert.Equal(oAdded.ProlinkId, New Guid(oAdded.ProlinkId).ToString())
     End Sub
 
     <Fact>

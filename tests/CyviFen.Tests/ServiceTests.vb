@@ -72,6 +72,13 @@ Public Class ServiceTests
         oRet = oFactory.AddStore(NewStore("4711", "ACC1"))
         Assert.Equal(2, oRet.StoreResult)
         Assert.Equal("Invalid Prolink Id", oRet.Message)
+
+        ' A call that fails leaves nothing of the result before it.
+        oFactory.User = Nothing
+        oRet = oFactory.AddUser()
+        Assert.Equal("", oRet.ProlinkId)
+        Assert.Equal(0, oRet.StoreResult)
+        Assert.StartsWith("Object reference not set", oRet.Message)
     End Sub
 
     <Theory>

@@ -154,6 +154,7 @@ namespace ProDemand.Tests
         public void TheSameRequestShowsTheOpenWindowAndClosingItEndsTheIntent()
         {
             var shop = Started("shop");
+            shop.CloseIntegration();
             shop.StartIntegration(Request(), IntentFactory.Intents.PartsAndLabor);
             IntentWindow first = Windows().Single();
             shop.StartIntegration(Request(), IntentFactory.Intents.PartsAndLabor);

@@ -44,6 +44,13 @@ namespace ProDemand.Tests
 
             var empty = Refusal(HttpStatusCode.InternalServerError, "");
             Assert.Null(empty.http_status_code);
+
+            // A refusal whose body is empty or not JSON still gives its status.
+            Assert.Equal("401", Refusal(HttpStatusCode.Unauthorized, "").http_status_code);
+            var html = Refusal(HttpStatusCode.BadRequest, "<html>Bad Request</html>", "Bad Request");
+            Assert.Equal("400", html.http_status_code);
+            Assert.Equal("BadRequest", html.error);
+            Assert.Equal("Bad Request", html.Message);
         }
 
         private static string Md5(string text)

@@ -40,6 +40,10 @@ namespace ProDemand
         public IRestResponse ExecuteGetRequest(string serviceUri, RequestParameters paramList, IAuthenticator Authenticator = null)
         {
             var client = new RestClient(new Uri(serviceUri));
+            if (Authenticator != null)
+            {
+                client.Authenticator = Authenticator;
+            }
             var request = new RestRequest(Method.GET);
             foreach (RequestParameters.Param param in paramList.Parameters)
             {
@@ -85,12 +89,12 @@ namespace ProDemand
                     }
                 case HttpStatusCode.Unauthorized:
                     {
-                        er = JsonConvert.DeserializeObject<M1HttpServerError>(response.Content);
+                        er = ReadError(response);
                         throw new HttpResponseException(er.message, er); 
                     }
                 case HttpStatusCode.BadRequest:
                     {
-                        er = JsonConvert.DeserializeObject<M1HttpServerError>(response.Content);
+                        er = ReadError(response);
                         throw new HttpResponseException(er.message, er);
                     }
                 // With empty content, such as a transport failure or a status with no body,
@@ -103,11 +107,33 @@ namespace ProDemand
                         }
                         else
                         {
-                            er = JsonConvert.DeserializeObject<M1HttpServerError>(response.Content);
+                            er = ReadError(response);
                             throw new HttpResponseException(er.message, er);
                         }
                 }
             }
         } 
+
+        /// <summary>
+        /// The server's error JSON, or, for an empty or non-JSON body, an error built from the
+        /// status as for a 404.
+        /// </summary>
+        private static M1HttpServerError ReadError(IRestResponse response)
+        {
+            try
+            {
+                var er = JsonConvert.DeserializeObject<M1HttpServerError>(response.Content);
+                if (er != null)
+                    return er;
+            }
+            catch (JsonException)
+            {
+            }
+            var m1error = new M1HttpServerError();
+            m1error.error = response.StatusCode.ToString();
+            m1error.http_status_code = ((int)response.StatusCode).ToString();
+            m1error.message = response.StatusDescription;
+            return m1error;
+        }
     }
 }

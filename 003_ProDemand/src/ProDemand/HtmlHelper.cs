@@ -122,7 +122,7 @@ namespace ProDemand
             return @"<script type=""text/javascript"">
                                               
                             window.onload = function() {
-                                    setTimeout(launchIntent(), 1000);
+                                    setTimeout(launchIntent, 1000);
                                 };
                             function launchIntent(){
                                 document.getElementById(""initLoader"").style.display=""none""                                                  

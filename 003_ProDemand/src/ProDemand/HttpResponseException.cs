@@ -30,7 +30,7 @@ namespace ProDemand
         {
         }
 
-        public HttpResponseException(string v, object badRequest)
+        public HttpResponseException(string v, object badRequest) : base(v)
         {
             this.v = v;
             this.badRequest = badRequest;

@@ -105,7 +105,7 @@ namespace ProDemand
 
             try
             {
-                intent.Close();
+                intent?.Close();
             }
             catch (Exception e)
             {

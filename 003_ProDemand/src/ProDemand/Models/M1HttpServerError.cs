@@ -1,7 +1,8 @@
 namespace ProDemand.Models
 {
     /// <summary>
-    /// The error JSON the service answers with; validateResponse also builds one for a 404.
+    /// The error JSON the service answers with; validateResponse also builds one for a 404 or a
+    /// body that is empty or not JSON.
     /// </summary>
     public class M1HttpServerError
     {
