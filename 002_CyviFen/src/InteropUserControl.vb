@@ -303,7 +303,7 @@ Partial Public Class InteropUserControl
         ' The integrator id SetProlinkParams took from the host, or the configured one before it.
         Dim sIntegratorId As String = My.Settings.IntegratorId
         If oSOLDEMEXMain.User IsNot Nothing Then sIntegratorId = oSOLDEMEXMain.User.IntegratorId
-        oSOLDEMEXMain.User = New clsUser
+        oSOLDEMEXMain.User = New clsUser With {.IntegratorId = sIntegratorId}
 
         ' An e-mail address is required only when Country is "CAN"; other shops may leave it
         ' blank.
@@ -313,7 +313,6 @@ Partial Public Class InteropUserControl
         End If
 
         With oSOLDEMEXMain.User
-            .IntegratorId = sIntegratorId
             .ShopName = Trim(txtshopname.Text)
             .ContactPerson = Trim(txtcontact.Text)
             .AddressLine1 = Trim(txtaddr1.Text)

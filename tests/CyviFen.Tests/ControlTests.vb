@@ -63,7 +63,13 @@ Public Class ControlTests
         oShop.ShopName = "Main Street Garage"
         oShop.email = "shop@example.com"
         oControl.SetProlinkParams("HOST_ID", "", oShop)
+        Dim oEmail As TextBox = Find(Of TextBox)(oControl, "txtEmail")
+        oEmail.Text = ""
 
+        PressClosingDialogs(oControl, "Button1_Click")
+        Assert.Null(oAdded)
+
+        oEmail.Text = "shop@example.com"
         PressClosingDialogs(oControl, "Button1_Click")
 
         Assert.Equal("HOST_ID", oAdded.IntegratorId)
