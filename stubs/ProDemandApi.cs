@@ -1,4 +1,4 @@
-// Stand-in for the ProDemand REST API that 003_ProDemand calls: discovery (GET {base}/discovery
+// Stand-in for the ProDemand REST API that src/ProDemand calls: discovery (GET {base}/discovery
 // answers each requested name with an address on this server), the token endpoint and the refresh
 // endpoint (Digest header checked against the user's password), and the update endpoint (bearer
 // token checked; only a grant the user holds is given). Refusals answer the error JSON that
