@@ -1,5 +1,4 @@
 Imports System.Windows.Forms
-Imports Microsoft.InteropFormTools
 Imports CyviFen.SOLDEMEXPunchout
 Imports System
 Imports System.Web.Services

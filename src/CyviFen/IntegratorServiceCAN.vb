@@ -63,10 +63,8 @@ Public Class IntegratorServiceCAN
         sRetStr = oService.AddUser(_User.IntegratorId, _User.ShopName, _User.ContactPerson, _User.AddressLine1, _
                                    _User.AddressLine2, _User.City, _User.Province, _User.Postal)
 
-        Dim R As New System.Guid
-        R = Nothing
         Try
-            R = New System.Guid(sRetStr)
+            System.Guid.Parse(sRetStr)
             Me._ProLinkId = sRetStr
             Me._User.ProlinkId = Me._ProLinkId
             oRet.ProlinkId = sRetStr

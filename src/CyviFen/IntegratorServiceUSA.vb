@@ -76,13 +76,10 @@ Public Class IntegratorServiceUSA
         ' either the new ProLink id as a GUID string or an error text.
         sRetStr = oService.AddUser(_User.IntegratorId, _User.ShopName, _User.ContactPerson, _User.AddressLine1, _User.AddressLine2, _User.City, _User.Province, _User.Postal)
 
-        Dim R As New System.Guid
-        R = Nothing
-
         ' Parsing as a GUID tells the two replies apart. A non-GUID or Nothing reply throws,
         ' the text becomes the message, and the earlier ProLinkId is kept.
         Try
-            R = New System.Guid(sRetStr)
+            System.Guid.Parse(sRetStr)
             Me._ProLinkId = sRetStr
             Me._User.ProlinkId = Me._ProLinkId
             oRet.ProlinkId = sRetStr
@@ -286,8 +283,8 @@ Public Class IntegratorServiceFactory
     Function GetPunchoutUrl() As String
         Return _Integrator.GetPunchoutUrl
     End Function
-    Sub New(ByVal T As IIntegratorService)
-        _Integrator = T
+    Sub New(ByVal oIntegrator As IIntegratorService)
+        _Integrator = oIntegrator
     End Sub
 
     Function GetDemoStore() As clsStore

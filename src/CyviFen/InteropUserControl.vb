@@ -1,4 +1,3 @@
-Imports CyviFen.IntegratorService
 Imports System.ComponentModel
 Imports System.Web.Services.Protocols
 
@@ -299,7 +298,7 @@ Partial Public Class InteropUserControl
 
     Dim oResp As Object
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddUser.Click
+    Private Sub cmdAddUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddUser.Click
         ' The integrator id SetProlinkParams took from the host, or the configured one before it.
         Dim sIntegratorId As String = My.Settings.IntegratorId
         If oSOLDEMEXMain.User IsNot Nothing Then sIntegratorId = oSOLDEMEXMain.User.IntegratorId

@@ -131,7 +131,6 @@ Public Class InventoryItemSet
     ''' throwing.
     ''' </summary>
     Public Function Item(ByVal nIndex As Integer) As CyviFen.InventoryItem
-        Dim i As Integer = 0
         Try
             If nIndex < 0 Then
                 Item = Nothing

@@ -100,12 +100,11 @@ Public Class Main
                                     _User.Province, _
                                     _User.Postal)
 
-            Dim o As New Guid
             Try
                 ' The service returns either a GUID string on success or error text. Only text
                 ' that parses as a GUID is taken as the new id. Anything else becomes Message,
                 ' with ProlinkId empty.
-                o = New Guid(sRetStr)
+                Guid.Parse(sRetStr)
                 ' success
                 _ProLinkId = sRetStr
                 _User.ProlinkId = _ProLinkId

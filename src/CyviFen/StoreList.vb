@@ -69,7 +69,6 @@ Public Class StoreList
     End Sub
 
     Public Function Item(ByVal nIndex As Integer) As clsStore
-        Dim index As Integer = 0
         Try
             ' Positions are 1-based; 0 or past Count also yields Nothing through the Catch.
             If (nIndex < 0) Then

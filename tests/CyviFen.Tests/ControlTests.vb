@@ -1,5 +1,6 @@
 ''' <summary>
-''' C4 to C6 through InteropUserControl as a host drives it (needs a display: xvfb-run).
+''' Add User, the host's stores, the shop parameters and Test Mode, Import Existing Account and
+''' the host calls, through InteropUserControl as a host drives it (needs a display: xvfb-run).
 ''' </summary>
 <Collection("Settings")>
 Public Class ControlTests
@@ -66,11 +67,11 @@ Public Class ControlTests
         Dim oEmail As TextBox = Find(Of TextBox)(oControl, "txtEmail")
         oEmail.Text = ""
 
-        PressClosingDialogs(oControl, "Button1_Click")
+        PressClosingDialogs(oControl, "cmdAddUser_Click")
         Assert.Null(oAdded)
 
         oEmail.Text = "shop@example.com"
-        PressClosingDialogs(oControl, "Button1_Click")
+        PressClosingDialogs(oControl, "cmdAddUser_Click")
 
         Assert.Equal("HOST_ID", oAdded.IntegratorId)
         Assert.Equal(oAdded.ProlinkId, New Guid(oAdded.ProlinkId).ToString())
