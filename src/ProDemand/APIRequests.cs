@@ -32,8 +32,7 @@ namespace ProDemand
             
             // Execute does not throw on HTTP error statuses. Callers pass the response to
             // validateResponse to turn a failure into an exception.
-            IRestResponse response = client.Execute(request);
-            return response;
+            return client.Execute(request);
 
         }
         
@@ -50,8 +49,7 @@ namespace ProDemand
                 request.AddParameter(param.name, param.value);
             }
             
-            IRestResponse response = client.Execute(request);
-            return response;
+            return client.Execute(request);
         }
         
         public void ValidateTokenRequest()
@@ -83,9 +81,7 @@ namespace ProDemand
                         m1error.message = response.StatusDescription;
                         m1error.details = null;
 
-                        er = m1error;
-                        
-                        throw new HttpResponseException(er.message, er);
+                        throw new HttpResponseException(m1error.message, m1error);
                     }
                 case HttpStatusCode.Unauthorized:
                     {

@@ -30,9 +30,9 @@ namespace ProDemand
         {
         }
 
-        public HttpResponseException(string v, object badRequest) : base(v)
+        public HttpResponseException(string message, object badRequest) : base(message)
         {
-            this.v = v;
+            this.message = message;
             this.badRequest = badRequest;
         }
 
@@ -48,6 +48,6 @@ namespace ProDemand
         public string error;
         public object details;
         private object badRequest;
-        private string v;
+        private string message;
     }
 }
