@@ -1,6 +1,7 @@
 ''' <summary>
-''' C1 to C3, C5 and C7 against the stand-in: the connectors as the control joins them through
-''' IntegratorServiceFactory, and Main straight through the SOAP clients.
+''' Add User, Add Store, Remove Store and the test mode against the stand-in: the connectors as
+''' the control joins them through IntegratorServiceFactory, and Main straight through the SOAP
+''' clients.
 ''' </summary>
 <Collection("Settings")>
 Public Class ServiceTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' C8: the store and inventory sets a host fills and reads.
+''' The store and inventory sets a host fills and reads.
 ''' </summary>
 Public Class SetsTests
 

@@ -11,8 +11,9 @@ using Xunit;
 namespace ProDemand.Tests
 {
     /// <summary>
-    /// P1 to P5 and H1 through integration as a shop calls it, against the stand-in (users in
-    /// stubs/users.txt). Needs a display: xvfb-run.
+    /// Discovery, intents, transfer, closing and tokens through integration as a shop calls it,
+    /// with the COM request and response, against the stand-in (users in stubs/users.txt). Needs a
+    /// display: xvfb-run.
     /// </summary>
     public class IntegrationTests : IDisposable
     {
