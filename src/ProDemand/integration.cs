@@ -162,10 +162,9 @@ namespace ProDemand
         bool IsIntentRequestChanged(IntentRequest intentData)
         {
             // Compares the new IntentRequest object to that last open.
-            var rd = intent.intent_type.M1Intent;
             // If the stored value is not an IntentRequest, the cast gives null and the new request
             // is compared against null.
-            IntentRequest origRequest = rd as ProDemand.Models.IntentRequest;
+            IntentRequest origRequest = intent.intent_type.M1Intent as ProDemand.Models.IntentRequest;
             return !intentData.Equals(origRequest);
         }
 
