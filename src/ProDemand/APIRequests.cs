@@ -75,13 +75,8 @@ namespace ProDemand
                 // description instead.
                 case HttpStatusCode.NotFound:
                     {
-                        var m1error = new M1HttpServerError();
-                        m1error.error = response.StatusCode.ToString();
-                        m1error.http_status_code = "404";
-                        m1error.message = response.StatusDescription;
-                        m1error.details = null;
-
-                        throw new HttpResponseException(m1error.message, m1error);
+                        er = ErrorFromStatus(response);
+                        throw new HttpResponseException(er.message, er);
                     }
                 case HttpStatusCode.Unauthorized:
                     {
@@ -125,10 +120,19 @@ namespace ProDemand
             catch (JsonException)
             {
             }
+            return ErrorFromStatus(response);
+        }
+
+        /// <summary>
+        /// An error built from the status code and description alone.
+        /// </summary>
+        private static M1HttpServerError ErrorFromStatus(IRestResponse response)
+        {
             var m1error = new M1HttpServerError();
             m1error.error = response.StatusCode.ToString();
             m1error.http_status_code = ((int)response.StatusCode).ToString();
             m1error.message = response.StatusDescription;
+            m1error.details = null;
             return m1error;
         }
     }
